@@ -9,7 +9,7 @@ Public Class Marshal
 
     Public Shared Function GetActiveObject(ByVal progID As String) As Object
         Dim sessionFile As String = Environment.GetEnvironmentVariable("SOLIDEDGE_SESSION")
-        If progID = "SolidEdge.Application" AndAlso Not String.IsNullOrEmpty(sessionFile) AndAlso File.Exists(sessionFile) Then
+        If progID = "SolidEdge.Application" AndAlso File.Exists(sessionFile) Then
             Return New SolidEdgeFramework.Application(sessionFile)
         End If
         Throw New COMException("Operation unavailable", MK_E_UNAVAILABLE)
