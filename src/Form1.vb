@@ -215,9 +215,15 @@ Public Class Form1
             If oItem.Checked Then
                 sItemPath = oItem.SubItems(1).Text & "\" & oItem.Text
 
-                ' Files already open in the session are not opened a second time.
+                ' Files already open in the session are not opened a second time. A file that
+                ' can't be opened, say moved or deleted since the set was saved, is reported and
+                ' the other checked files are still opened.
                 If Not IsFileOpen(sItemPath) Then
-                    oDocs.Open(sItemPath)
+                    Try
+                        oDocs.Open(sItemPath)
+                    Catch
+                        MessageBox.Show("Could not open " & sItemPath & "!", sCaption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    End Try
                 End If
 
             End If

@@ -91,12 +91,14 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Open_OpensCheckedFilesNotYetOpen()
-        Dim one = Part("A/one.par"), two = Part("B/two.asm")
-        Using form = Start(one, two)
+    Public Sub Open_OpensCheckedFilesNotYetOpen_ReportsMovedFile()
+        Dim moved = Part("A/moved.par"), one = Part("A/one.par"), two = Part("B/two.asm")
+        Using form = Start(moved, one, two)
+            File.Delete(moved)
             File.WriteAllLines(sessionFile, {two})
-            Press(form, "btnOpen")
-            Assert.Equal({two, Path.GetDirectoryName(one) & "\one.par"}, File.ReadAllLines(sessionFile))
+            Dim dirA = Path.GetDirectoryName(one)
+            Assert.Equal({"Could not open " & dirA & "\moved.par!"}, Press(form, "btnOpen"))
+            Assert.Equal({two, dirA & "\one.par"}, File.ReadAllLines(sessionFile))
         End Using
     End Sub
 
