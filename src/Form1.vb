@@ -107,9 +107,10 @@ Public Class Form1
         For Each oItem In lvFiles.Items
             If oItem.Checked Then
                 ' Each line holds one full path: the Path column, a backslash, then the File Name.
-                ' For example, "C:\Parts" and "a.par" give "C:\Parts\a.par". Load splits this back
-                ' into the two columns, and Open rebuilds it the same way.
-                oFile.WriteLine(oItem.SubItems(1).Text & "\" & oItem.Text)
+                ' For example, "C:\Parts" and "a.par" give "C:\Parts\a.par", and "C:\" and "a.par"
+                ' give "C:\a.par". Load splits this back into the two columns, and Open rebuilds it
+                ' the same way.
+                oFile.WriteLine(oItem.SubItems(1).Text.TrimEnd("\"c) & "\" & oItem.Text)
             End If
         Next
 
@@ -213,7 +214,7 @@ Public Class Form1
 
         For Each oItem In lvFiles.Items
             If oItem.Checked Then
-                sItemPath = oItem.SubItems(1).Text & "\" & oItem.Text
+                sItemPath = oItem.SubItems(1).Text.TrimEnd("\"c) & "\" & oItem.Text
 
                 ' Files already open in the session are not opened a second time. A file that
                 ' can't be opened, say moved or deleted since the set was saved, is reported and
