@@ -153,9 +153,6 @@ Public Class Form1
         ' Cancelling leaves FileName empty, and the current list is kept.
         If sSetFileName = String.Empty Then Exit Sub
 
-        'Clear List
-        lvFiles.Items.Clear()
-
         'Read Set File and add items to List
         oFile = New StreamReader(sSetFileName)
 
@@ -170,6 +167,15 @@ Public Class Form1
             Loop
         End Using
 
+        ' A set file that can't be read is reported, and the current list is kept.
+        If Err.Number <> 0 Then
+            MessageBox.Show("Could not read " & sSetFileName & "!", sCaption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
+        'Clear List
+        lvFiles.Items.Clear()
+
         'Set NAME and PATH from Saved Set
         If oList.Count > 0 Then
 
@@ -179,6 +185,13 @@ Public Class Form1
                 ' ListAllFiles builds.
                 sFileName = System.IO.Path.GetFileName(sFile)
                 sFilePath = System.IO.Path.GetDirectoryName(sFile)
+
+                ' A line that isn't a valid path is skipped rather than listed under the
+                ' previous line's name and folder.
+                If Err.Number <> 0 Then
+                    Err.Clear()
+                    Continue For
+                End If
 
                 'Add File Name to List with Label
                 oItem = lvFiles.Items.Add(sFileName)
