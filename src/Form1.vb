@@ -34,8 +34,6 @@ Public Class Form1
     Private Sub ListAllFiles()
         Dim sFileName As String = String.Empty
         Dim sFilePath As String = String.Empty
-        Dim sItemName As String = String.Empty
-        Dim sItemPath As String = String.Empty
 
         Dim oItem As ListViewItem
 
