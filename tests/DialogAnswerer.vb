@@ -23,8 +23,8 @@ Friend Class DialogAnswerer
             Dim buttons = controls.OfType(Of Button)()
             Dim ok = buttons.FirstOrDefault(Function(b) b.Text = "OK")
             If ok IsNot Nothing Then
-                Dim text = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                Messages.Add(CStr(text.GetValue(dialog)))
+                Dim textField = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Messages.Add(CStr(textField.GetValue(dialog)))
                 ok.PerformClick()
             ElseIf fileName Is Nothing Then
                 buttons.First(Function(b) b.Text = "Cancel").PerformClick()
